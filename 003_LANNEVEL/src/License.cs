@@ -162,10 +162,10 @@ namespace LANNEVEL
 			{
 				string strOut;
 
-				strOut = strLicense + "~" +		//License
+				strOut = strLicenseKey + "~" +		//License
 						 strPurchaseDate + "~" + //PurchaseDate
 						 Encryption.Encrypt(strNumberLicenses) + "~" +
-						 Encryption.Encrypt(strLicense); //CheckKey
+						 Encryption.Encrypt(strLicenseKey); //CheckKey
 				
 				return(strOut);
 			}
