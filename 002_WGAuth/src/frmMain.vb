@@ -101,6 +101,8 @@ Public Class frmMain
             Return True
         Catch Ex As Exception
             Return False
+        Finally
+            objEventLog.Dispose()
         End Try
 
     End Function

@@ -34,6 +34,7 @@ namespace LANNEVEL
 				objEventLog.WriteEntry(Entry, EventType);
 			}
 			catch(Exception) {}
+			finally { objEventLog.Dispose(); }
 		}
 	}
 }
