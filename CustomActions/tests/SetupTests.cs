@@ -11,7 +11,7 @@ namespace CustomActions.Tests
 	/// </summary>
 	public class SetupTests
 	{
-		// A fresh install folder holding a copy of the IA4WG.exe.config that 002_WGAuth ships.
+		// A fresh install folder holding a copy of the IA4WG.exe.config that WG_Auth ships.
 		private static string InstallFolder()
 		{
 			string dir = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString());
