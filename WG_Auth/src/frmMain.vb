@@ -32,8 +32,8 @@ Public Class frmMain
         Dim myResponse As Integer
 
         myResponse = MsgBox("If you close this application you will not be able to access the internet! Are you sure?", MsgBoxStyle.YesNo, System.Configuration.ConfigurationSettings.AppSettings("Form_Text"))
-        ' MsgBox returns 6 for Yes; any other answer leaves the application running.
-        If myResponse = 6 Then
+        ' Any answer other than Yes leaves the application running.
+        If myResponse = MsgBoxResult.Yes Then
             Me.Close()
         End If
     End Sub
